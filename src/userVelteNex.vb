@@ -11,6 +11,7 @@ Public Class userVelteNex
             Path = FilePath
             ' Clearing comes first, so a missing file, an unknown extension or a viewer whose
             ' constructor throws leaves the panel empty.
+            If HasChildren Then Controls(0).Dispose()
             Me.Controls.Clear()
 
             If My.Computer.FileSystem.FileExists(Path) = True Then

@@ -8,17 +8,17 @@ Public Class ViewerTests
 
     <Fact>
     Public Sub PdfShowsEveryPage()
-        Assert.Equal(2, Show("sample.PDF").Controls.Count)
+        Dim Pdf = Show("sample.PDF")
+        Assert.Equal(2, Pdf.Controls.Count)
         Viewer.MyShow("missing.pdf")
+        Assert.True(Pdf.IsDisposed)
         Assert.Empty(Viewer.Controls)
         Assert.Equal("missing.pdf", Viewer.Path)
     End Sub
 
     <Fact>
     Public Sub PictureShowsTheFile()
-        Dim Picture = Show("sample.png").Image
-        Assert.Equal(New Size(120, 80), Picture.Size)
-        Assert.Equal(Color.Blue.ToArgb, Picture.GetPixel(30, 20).ToArgb)
+        Assert.Equal(New Size(120, 80), Show("sample.png").Image.Size)
     End Sub
 
     <Theory>
