@@ -22,7 +22,7 @@ Public Class userVelteNex
                 Dim ext = Info.Extension.ToLower
                 Dim FileFlag As Boolean = False
 
-                If ext.ToString.ToUpper.EndsWith(".PDF") Then
+                If ext.EndsWith(".pdf") Then
                     Me.Controls.Add(New userVelteNexPdf(Path) With {.Dock = DockStyle.Fill})
                     FileFlag = True
                     ' Each match exits at once, so at most one viewer is added.
