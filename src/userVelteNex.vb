@@ -16,10 +16,9 @@ Public Class userVelteNex
 
             If My.Computer.FileSystem.FileExists(Path) = True Then
 
-                Dim Info As New System.IO.FileInfo(Path)
                 ' Extension keeps its leading dot and is lowercased to match the lowercase lists;
                 ' a file without an extension matches nothing.
-                Dim ext = Info.Extension.ToLower
+                Dim ext = New System.IO.FileInfo(Path).Extension.ToLower
                 Dim FileFlag As Boolean = False
 
                 If ext.EndsWith(".pdf") Then
