@@ -29,8 +29,8 @@ Public Class userVelteNex
                 End If
 
                 If FileFlag = False Then
-                    For Each item2 As String In ImageExt
-                        If ext.EndsWith(item2) Then
+                    For Each Item As String In ImageExt
+                        If ext.EndsWith(Item) Then
                             Me.Controls.Add(New userVelteNexpic(Path) With {.Dock = DockStyle.Fill})
                             FileFlag = True
                             Exit Sub
@@ -39,8 +39,8 @@ Public Class userVelteNex
                 End If
 
                 If FileFlag = False Then
-                    For Each item2 As String In ExcelExt
-                        If ext.EndsWith(item2) Then
+                    For Each Item As String In ExcelExt
+                        If ext.EndsWith(Item) Then
                             Me.Controls.Add(New userVelteNexExcel(Path) With {.Dock = DockStyle.Fill})
                             FileFlag = True
                             Exit Sub
@@ -49,8 +49,8 @@ Public Class userVelteNex
                 End If
 
                 If FileFlag = False Then
-                    For Each item2 As String In WordExt
-                        If ext.EndsWith(item2) Then
+                    For Each Item As String In WordExt
+                        If ext.EndsWith(Item) Then
                             Me.Controls.Add(New userObredexWord(Path) With {.Dock = DockStyle.Fill})
                             FileFlag = True
                             Exit Sub
